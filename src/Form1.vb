@@ -971,7 +971,7 @@ Public Class Form1
         For i = 0 To tableList.Items.Count - 1
             tableList.SetItemChecked(i, cbxCheckAll.Checked)
         Next
-
+        changeSaveAllFileStatus()
     End Sub
 
     Private Sub cbxSelectAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxSelectAll.CheckedChanged
