@@ -399,10 +399,11 @@ Public Class Form1
     ''' <remarks>数据库中的表明为类名去掉一个前缀标志，默认3个字符如：tblABC，获取类名返回 ABC
     ''' </remarks>
     Private Function SetClassName(ByVal str As String) As String
-        ' Mid takes the first three characters. "tblOrder" gives "Order", and "tbluser" gives
-        ' "User".
+        ' The seven-letter prefix "garbero" is dropped whole, so "garberoStore" gives "Store". Mid
+        ' takes the first three characters. "tblOrder" gives "Order", and "tbluser" gives "User".
+        If Mid(str, 1, 7) = "garbero" Then Return FirstUpper(str.Substring(7))
         Select Case Mid(str, 1, 3)
-            Case "tbl", "dev", "cmd", "garbero"
+            Case "tbl", "dev", "cmd"
                 Return FirstUpper(str.Substring(3))
             Case Else
                 Return str
@@ -580,8 +581,10 @@ Public Class Form1
         If SQLType.EndsWith(")") Then
             ' Takes the text between the first "(" and the closing ")". For "varchar(200)" that is
             ' Substring(8, 12 - 7 - 2) = "200", which yields MaxLength="200", and because 200 >
-            ' 100 the box becomes multi-line.
-            Dim sqlTypeLenth As Integer = SQLType.Substring(SQLType.IndexOf("(") + 1, SQLType.Length - SQLType.IndexOf("(") - 2)
+            ' 100 the box becomes multi-line. Text that is no whole number, such as the "18,2" of
+            ' "decimal(18,2)" or the "max" of "varchar(max)", gives no MaxLength.
+            Dim sqlTypeLenth As Integer
+            If Not Integer.TryParse(SQLType.Substring(SQLType.IndexOf("(") + 1, SQLType.Length - SQLType.IndexOf("(") - 2), sqlTypeLenth) Then Return maxLength
             maxLength = " MaxLength=""" + sqlTypeLenth.ToString + """ "
             If sqlTypeLenth > 100 Then maxLength += " TextMode=""MultiLine"" "
         End If

@@ -18,7 +18,8 @@ Public Class RuleTests
                 Assert.Equal({"Order", "OrderLine", "User", "Product"}, names)
                 Assert.Equal({"int=Long", "varchar(20)=String", "varchar(200)=String", "datetime=DateTime", "money=Decimal",
                               "smallint=Integer", "bit=Boolean", "text=String", "int=Long", "float=Double",
-                              "smallint=Integer", "=String", "varchar(10)=String", "uniqueidentifier=uniqueidentifier"}, types)
+                              "smallint=Integer", "=String", "varchar(10)=String", "uniqueidentifier=uniqueidentifier",
+                              "decimal(18,2)=decimal(18,2)", "varchar(max)=String"}, types)
             End Sub)
     End Sub
 
@@ -31,6 +32,10 @@ Public Class RuleTests
                 Assert.Contains("<asp:TextBox ID=""OrderNo"" runat=""server""  MaxLength=""20"" ></asp:TextBox>", markup)
                 Assert.Contains("<asp:TextBox ID=""Remark"" runat=""server""  MaxLength=""200""  TextMode=""MultiLine"" ></asp:TextBox>", markup)
                 Assert.Contains("<asp:TextBox ID=""Memo"" runat=""server"" ></asp:TextBox>", markup)
+                Find(window, "tableList").SetSelected(3, True)
+                markup = Find(window, "WebUI").Text
+                Assert.Contains("<asp:TextBox ID=""Weight"" runat=""server"" ></asp:TextBox>", markup)
+                Assert.Contains("<asp:TextBox ID=""Spec"" runat=""server"" ></asp:TextBox>", markup)
             End Sub)
     End Sub
 
