@@ -751,7 +751,7 @@ Public Class Form1
             ' Columns are built comma-first, one per line, so the list can be joined without
             ' tracking the last item.
             IBatisSB.Append(br & "              " + _
-                            ＴrimFirst(selectItem))
+                            TrimFirst(selectItem))
         Else
             IBatisSB.Append("*")
         End If
@@ -770,14 +770,14 @@ Public Class Form1
             selectItem += "              ," + objRow("propertyCode") + br
         Next
         IBatisSB.Append("              " + _
-                        ＴrimFirst(selectItem) + br)
+                        TrimFirst(selectItem) + br)
         IBatisSB.Append(vbTab + "    )Values(" + br)
         selectItem = ""
         For Each objRow As DataRow In tblClassProperty.Rows
             selectItem += dynamicDateTimeInsert(objRow)
         Next
         IBatisSB.Append("              " + _
-                        ＴrimFirst(selectItem))
+                        TrimFirst(selectItem))
         IBatisSB.Append(br + vbTab + "    )" + br)
         ' Returns the new identity value, which matches the Long result of Insert in the generated
         ' interface.
@@ -793,7 +793,7 @@ Public Class Form1
             End If
         Next
         IBatisSB.Append("              " + _
-                        ＴrimFirst(selectItem))
+                        TrimFirst(selectItem))
         IBatisSB.Append(br + "           WHERE " + pk + " = #" + pk + "#" + br)
         IBatisSB.Append("       </update>" + br)
         IBatisSB.Append("       <update id=""Update" & classNameStr.Text + "s""  parameterClass=""ArrayList"">" + br)
@@ -808,7 +808,7 @@ Public Class Form1
             End If
         Next
         IBatisSB.Append("               " + _
-                        ＴrimFirst(selectItem))
+                        TrimFirst(selectItem))
         IBatisSB.Append(br + "               WHERE " + pk + " = #[]." + pk + "#" + br)
         IBatisSB.Append("           </iterate>" + br)
         IBatisSB.Append("       </update>" + br)
@@ -854,10 +854,9 @@ Public Class Form1
     End Function
     ''' <summary>
     ''' Strips the leading comma of a comma-first list. "  ,Id" + br + "  ,Name" + br becomes " Id"
-    ''' + br + "  ,Name". Trim also removes the trailing line break, so callers add their own. The
-    ''' first letter of this name is the full-width Ｔ, and calls must use the same character.
+    ''' + br + "  ,Name". Trim also removes the trailing line break, so callers add their own.
     ''' </summary>
-    Private Function ＴrimFirst(ByVal value As String) As String
+    Private Function TrimFirst(ByVal value As String) As String
         value = value.Trim
         If value.Length > 0 AndAlso value.Substring(0, 1) = "," Then
             Return " " + value.Substring(1)
