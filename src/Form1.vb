@@ -235,8 +235,8 @@ Public Class Form1
                     ' either value is missing or too large for CInt, the catch leaves the date
                     ' that failed as it was set for the previous column (DateTime's default on the
                     ' first column).
-                    CreationDate = d1 + New TimeSpan(8, 0, CInt(CLng(Column.SelectSingleNode("a:CreationDate", nsmgr).InnerText)))
-                    ModificationDate = d1 + New TimeSpan(8, 0, CInt(CLng(Column.SelectSingleNode("a:ModificationDate", nsmgr).InnerText)))
+                    CreationDate = d1 + New TimeSpan(8, 0, CInt(Column.SelectSingleNode("a:CreationDate", nsmgr).InnerText))
+                    ModificationDate = d1 + New TimeSpan(8, 0, CInt(Column.SelectSingleNode("a:ModificationDate", nsmgr).InnerText))
                 Catch ex As Exception
                 End Try
                 AddRow(IsKey, propertyCode, SQLType, DataType, Comment, CreationDate, ModificationDate)
