@@ -207,7 +207,7 @@ Public Class Form1
                 ClassComment.Text = ""
             End Try
             Me.Columns = table.SelectNodes("c:Columns/o:Column", nsmgr)
-            Dim d1 As New DateTime(1970, 1, 1)
+            Dim epoch As New DateTime(1970, 1, 1)
             For Each Column In Columns
                 Try
                     IsKey = Column.SelectSingleNode("a:Identity", nsmgr).InnerText
@@ -235,8 +235,8 @@ Public Class Form1
                     ' either value is missing or too large for CInt, the catch leaves the date
                     ' that failed as it was set for the previous column (DateTime's default on the
                     ' first column).
-                    CreationDate = d1 + New TimeSpan(8, 0, CInt(Column.SelectSingleNode("a:CreationDate", nsmgr).InnerText))
-                    ModificationDate = d1 + New TimeSpan(8, 0, CInt(Column.SelectSingleNode("a:ModificationDate", nsmgr).InnerText))
+                    CreationDate = epoch + New TimeSpan(8, 0, CInt(Column.SelectSingleNode("a:CreationDate", nsmgr).InnerText))
+                    ModificationDate = epoch + New TimeSpan(8, 0, CInt(Column.SelectSingleNode("a:ModificationDate", nsmgr).InnerText))
                 Catch ex As Exception
                 End Try
                 AddRow(IsKey, propertyCode, SQLType, DataType, Comment, CreationDate, ModificationDate)
@@ -642,18 +642,18 @@ Public Class Form1
     ''' <returns></returns>
     ''' <remarks></remarks>
     Private Function DateTimeFormat(ByVal objRow As DataRow) As String
-        Dim property1 As String = objRow("propertyCode")
+        Dim fieldName As String = objRow("propertyCode")
         If ckxChangeType.Checked Then
             Select Case objRow("VBType")
                 Case "Integer", "Long", "DateTime", "Double", "Decimal"
-                    Return "Utility.EmptyFormat(value." + property1 + ")"
+                    Return "Utility.EmptyFormat(value." + fieldName + ")"
                 Case "DateTime"
-                    Return "Utility.DateTimeFormat(value." + property1 + ")"
+                    Return "Utility.DateTimeFormat(value." + fieldName + ")"
                 Case Else
-                    Return "value." + property1 + ""
+                    Return "value." + fieldName + ""
             End Select
         Else
-            Return "value." + property1 + ""
+            Return "value." + fieldName + ""
         End If
     End Function
     ''' <summary>
